@@ -310,9 +310,9 @@ Public Class ClassDerby
                 For Each GalloB_ As ClassGallo In rPartes.Gallos
                     If GalloB_.NoPartido = GalloA_.NoPartido Then
                         If (CotejarSoloEntreAnillosDelMismoGrupo AndAlso GalloB_.IdGrupo = GalloA_.IdGrupo) Or Not CotejarSoloEntreAnillosDelMismoGrupo Then
-                            ' The team-mate may come back only if its preset round is the round
-                            ' being left; otherwise the swap is refused.
-                            If Not EstaGalloEnPeleaBloqueada(GalloB_) AndAlso GalloB_.RondaPredeterminaEnQueDebeCotejarse = NoRondaActual_ Then
+                            ' The team-mate may come back only if it has no preset round (0) or its
+                            ' preset round is the round being left; otherwise the swap is refused.
+                            If Not EstaGalloEnPeleaBloqueada(GalloB_) AndAlso (GalloB_.RondaPredeterminaEnQueDebeCotejarse = 0 Or GalloB_.RondaPredeterminaEnQueDebeCotejarse = NoRondaActual_) Then
                                 ' Indexes Rondas by round number minus one, which holds only while
                                 ' rounds are numbered from 1 in list order.
                                 Rondas(NoRondaActual_ - 1).Gallos.Add(GalloB_)

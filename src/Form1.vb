@@ -1,16 +1,24 @@
 Public Class Form1
 
-    Dim Derby As New ClassDerby(ModuleLlenarDerbysDificiles.derby_, ModuleLlenarDerbysDificiles.derbyCompadres_, New List(Of ClassDerby.ClassConfiguracionDeRonda))
+    Dim Derby As New ClassDerby(ModuleLlenarDerbysDificiles.derby_, ModuleLlenarDerbysDificiles.derbyCompadres_, ConfiguracionDeRondas())
+
+    ''' <summary>
+    ''' One configuration, with the class's defaults, for each of the window's four rounds.
+    ''' </summary>
+    Private Shared Function ConfiguracionDeRondas() As List(Of ClassDerby.ClassConfiguracionDeRonda)
+        Return Enumerable.Range(1, 4).Select(Function(i) New ClassDerby.ClassConfiguracionDeRonda).ToList()
+    End Function
 
     'boton cotejar
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' A new derby is built from the module data on each click, so instance state from the
         ' previous run is dropped. Members shared on ClassDerby, such as Rondas and Tolerancia,
         ' are not reset here.
-        Derby = New ClassDerby(ModuleLlenarDerbysDificiles.derby_, ModuleLlenarDerbysDificiles.derbyCompadres_, New List(Of ClassDerby.ClassConfiguracionDeRonda))
+        Derby = New ClassDerby(ModuleLlenarDerbysDificiles.derby_, ModuleLlenarDerbysDificiles.derbyCompadres_, ConfiguracionDeRondas())
         ' Partidos(0) must exist, and every entry is expected to have as many birds as the first
         ' one.
         Derby.TotalRondas = Derby.Partidos(0).Gallos.Count 'Los partidos no son fijos por lo que deben ser las mismas rondas que peleas por persona en este caso 4
+        Derby.DistribucionInicialDeGallos()
         Derby.CotejarPorRondas()
         MostrarGallosSinCotejar()
         MostrarPeleasEnRondas()
