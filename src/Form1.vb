@@ -5,7 +5,7 @@ Public Class Form1
     ''' <summary>
     ''' One configuration, with the class's defaults, for each of the window's four rounds.
     ''' </summary>
-    Private Shared Function ConfiguracionDeRondas() As List(Of ClassDerby.ClassConfiguracionDeRonda)
+    Friend Shared Function ConfiguracionDeRondas() As List(Of ClassDerby.ClassConfiguracionDeRonda)
         Return Enumerable.Range(1, 4).Select(Function(i) New ClassDerby.ClassConfiguracionDeRonda).ToList()
     End Function
 

@@ -28,8 +28,7 @@ Public MustInherit Class PruebaConDerby
 
     ''' <summary>The sample derby in four rounds, with the calls Form1's Cotejar Rondas makes before pairing.</summary>
     Protected Shared Function DerbyEnRondas() As ClassDerby
-        Dim derby As New ClassDerby(ModuleLlenarDerbysDificiles.derby_, ModuleLlenarDerbysDificiles.derbyCompadres_,
-                                    Enumerable.Range(1, 4).Select(Function(i) New ClassDerby.ClassConfiguracionDeRonda).ToList())
+        Dim derby As New ClassDerby(ModuleLlenarDerbysDificiles.derby_, ModuleLlenarDerbysDificiles.derbyCompadres_, Form1.ConfiguracionDeRondas())
         derby.TotalRondas = derby.Partidos(0).Gallos.Count
         derby.DistribucionInicialDeGallos()
         Return derby
