@@ -185,6 +185,8 @@ Public Class ClassDerby
                         Exit Sub
                     End If
                 Next
+                ' No bird could be pinned: the round is paired again, since each attempt cleared it.
+                ronda.Cotejar(EsOrdenamientoAscendente)
             End If
         Next
     End Sub

@@ -76,7 +76,7 @@ Public Class ClassRonda
             For Each Gallo In Me.Gallos
                 'si no está en peleas fijas y si No está como gallo que no fue cotejable.. Busca una pelea y la cotejará.
                 If Not ClassDerby.EstaGalloEnPeleaBloqueada(Gallo) AndAlso Not EstaEnPeleas(Gallo) Then
-                    If Not CotejarGallo(Gallo) Then
+                    If Not CotejarGallo(Gallo) AndAlso Not EstaEnPeleas(Gallo) Then
                         GallosNoCotejables.Add(Gallo)
                     End If
                 End If

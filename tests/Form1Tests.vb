@@ -57,11 +57,15 @@ Public Class Form1Tests
 
         Assert.InRange(TotalPeleas(0.05D), 1, 51)
         Assert.NotEmpty(ListasRondas.SelectMany(Function(l) l.Items.Cast(Of Object)))
+        ' Every bird of a round is in one of its fights or listed as unmatched.
+        For i = 0 To 3
+            Assert.Equal(26, 2 * PeleasValidas(CajasRondas(i).Text, 0.05D).Count + ListasRondas(i).Items.Count)
+        Next
     End Sub
 
     <Fact>
     Public Sub FijarUnGalloLePoneUnaPeleaFijadaYSinSeleccionNoHaceNada()
-        Form.NumericUpDownTolerancia.Value = 0.02D
+        Form.NumericUpDownTolerancia.Value = 0.03D
         Form.Button1.PerformClick()
         Form.NumericUpDownTolerancia.Value = 0.08D
         Dim antes = Form.TextBoxRonda1.Text
@@ -118,6 +122,7 @@ Public Class Form1Tests
     Public Sub FijarLibreLePoneUnaPeleaFijadaAlGalloSeleccionado()
         Form.NumericUpDownTolerancia.Value = 0.05D
         Form.ButtonCotejarLibre.PerformClick()
+        Assert.Equal(104, 2 * PeleasValidas(Form.TextBoxLibre.Text, 0.05D).Count + Form.ListBoxLibre.Items.Count)
         Dim anillo_ = Anillo(Form.ListBoxLibre.Items(0))
         Form.ListBoxLibre.SelectedIndex = 0
 
