@@ -214,7 +214,7 @@ Public Class ClassDerby
 
     Public Property ListaDeReubicaciones As New List(Of ClassReubicaciones)
 
-    Private TotalReubicaciones As Short = 0
+    Friend TotalReubicaciones As Short = 0
 
     Friend Sub ReubicacionAutomatica()
         If TotalDePeleas() = _Gallos.Count / 2 Then Exit Sub

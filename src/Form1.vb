@@ -152,6 +152,7 @@ Public Class Form1
     Private Sub ReubicacacionAutomatica()
         ' Cleared first so each automatic run starts with an empty list of relocations.
         Derby.ListaDeReubicaciones.Clear()
+        Derby.TotalReubicaciones = 0
         Derby.ReubicacionAutomatica()
         MostrarGallosSinCotejar()
         MostrarPeleasEnRondas()

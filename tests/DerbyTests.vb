@@ -43,19 +43,6 @@ Public Class DerbyTests
     End Sub
 
     <Fact>
-    Public Sub ReubicacionAutomaticaIntercambiaGallosYCotejaMas()
-        Dim derby = DerbyEnRondas()
-        derby.Cotejar()
-        Dim antes = derby.TotalDePeleas()
-
-        derby.ListaDeReubicaciones.Clear()
-        derby.ReubicacionAutomatica()
-
-        Assert.NotEmpty(derby.ListaDeReubicaciones)
-        Assert.True(derby.TotalDePeleas() > antes)
-    End Sub
-
-    <Fact>
     Public Sub NoSeIntercambiaUnCompaneroPredeterminadoOBloqueado()
         Dim derby = DerbyEnRondas()
         Dim gallo = ClassDerby.Rondas(0).Gallos(0)

@@ -1,3 +1,5 @@
+Imports System.Reflection
+
 ''' <summary>
 ''' The jobs as a user runs them: Form1 is made as My.Application makes it, shown (under Xvfb) and clicked.
 ''' </summary>
@@ -108,6 +110,22 @@ Public Class Form1Tests
         Assert.NotEqual(antes, CajasRondas.Select(Function(c) c.Text).ToList())
         Assert.True(TotalPeleas(0.05D) > antes.Sum(Function(t) PeleasValidas(t, 0.05D).Count))
         Assert.DoesNotContain(ClassDerby.Rondas(0).Gallos, Function(g) g.Anillo = anillo_)
+    End Sub
+
+    <Fact>
+    Public Sub ReubicacionAutomaticaTrasCotejarRondasMueveGallos()
+        Form.NumericUpDownTolerancia.Value = 0.05D
+        Form.Button1.PerformClick()
+        Dim antes = CajasRondas.Select(Function(c) c.Text).ToList()
+        Dim listadosAntes = ListasRondas.Sum(Function(l) l.Items.Count)
+
+        Form.ButtonReubicacionAutomatica.PerformClick()
+
+        Dim derby = CType(GetType(Form1).GetField("Derby", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), ClassDerby)
+        Assert.NotEmpty(derby.ListaDeReubicaciones)
+        Assert.NotEqual(antes, CajasRondas.Select(Function(c) c.Text).ToList())
+        Assert.True(ListasRondas.Sum(Function(l) l.Items.Count) < listadosAntes)
+        Assert.True(TotalPeleas(0.05D) > antes.Sum(Function(t) PeleasValidas(t, 0.05D).Count))
     End Sub
 
     <Fact>
