@@ -34,6 +34,19 @@ Public Class Form1Tests
         Return CajasRondas.SelectMany(Function(c) PeleasValidas(c.Text, tolerancia)).Count()
     End Function
 
+    ''' <summary>Sets the tolerance, clicks Cotejar Rondas and returns what the four boxes list.</summary>
+    Private Function CotejarRondas(tolerancia As Decimal) As List(Of String)
+        Form.NumericUpDownTolerancia.Value = tolerancia
+        Form.Button1.PerformClick()
+        Return CajasRondas.Select(Function(c) c.Text).ToList()
+    End Function
+
+    ''' <summary>The four boxes differ from what they listed before and hold more valid fights.</summary>
+    Private Sub AssertCambiaronConMasPeleas(antes As List(Of String), tolerancia As Decimal)
+        Assert.NotEqual(antes, CajasRondas.Select(Function(c) c.Text).ToList())
+        Assert.True(TotalPeleas(tolerancia) > antes.Sum(Function(t) PeleasValidas(t, tolerancia).Count))
+    End Sub
+
     <Fact>
     Public Sub AbreConToleranciaPorDefecto()
         Assert.Equal(0.08D, Form.NumericUpDownTolerancia.Value)
@@ -53,9 +66,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ToleranciaMenorDaMenosPeleasYListaLosGallosSinCotejar()
-        Form.NumericUpDownTolerancia.Value = 0.05D
+        CotejarRondas(0.05D)
         Assert.Equal(0.05D, ClassDerby.Tolerancia)
-        Form.Button1.PerformClick()
 
         Assert.InRange(TotalPeleas(0.05D), 1, 51)
         Assert.NotEmpty(ListasRondas.SelectMany(Function(l) l.Items.Cast(Of Object)))
@@ -67,8 +79,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub FijarUnGalloLePoneUnaPeleaFijadaYSinSeleccionNoHaceNada()
-        Form.NumericUpDownTolerancia.Value = 0.03D
-        Form.Button1.PerformClick()
+        CotejarRondas(0.03D)
         Form.NumericUpDownTolerancia.Value = 0.08D
         Dim antes = Form.TextBoxRonda1.Text
 
@@ -85,9 +96,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ReubicarGalloR1ARonda2ConElDialogoCambiaLasRondas()
-        Form.NumericUpDownTolerancia.Value = 0.05D
-        Form.Button1.PerformClick()
-        Dim antes = CajasRondas.Select(Function(c) c.Text).ToList()
+        Dim antes = CotejarRondas(0.05D)
         Dim anillo_ = Anillo(Form.ListBox1.Items(0))
         Form.ListBox1.SelectedIndex = 0
 
@@ -107,25 +116,21 @@ Public Class Form1Tests
 
         Assert.NotNull(elegida)
         Assert.Equal(DialogResult.OK, elegida.DialogResult)
-        Assert.NotEqual(antes, CajasRondas.Select(Function(c) c.Text).ToList())
-        Assert.True(TotalPeleas(0.05D) > antes.Sum(Function(t) PeleasValidas(t, 0.05D).Count))
+        AssertCambiaronConMasPeleas(antes, 0.05D)
         Assert.DoesNotContain(ClassDerby.Rondas(0).Gallos, Function(g) g.Anillo = anillo_)
     End Sub
 
     <Fact>
     Public Sub ReubicacionAutomaticaTrasCotejarRondasMueveGallos()
-        Form.NumericUpDownTolerancia.Value = 0.05D
-        Form.Button1.PerformClick()
-        Dim antes = CajasRondas.Select(Function(c) c.Text).ToList()
+        Dim antes = CotejarRondas(0.05D)
         Dim listadosAntes = ListasRondas.Sum(Function(l) l.Items.Count)
 
         Form.ButtonReubicacionAutomatica.PerformClick()
 
         Dim derby = CType(GetType(Form1).GetField("Derby", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), ClassDerby)
         Assert.NotEmpty(derby.ListaDeReubicaciones)
-        Assert.NotEqual(antes, CajasRondas.Select(Function(c) c.Text).ToList())
+        AssertCambiaronConMasPeleas(antes, 0.05D)
         Assert.True(ListasRondas.Sum(Function(l) l.Items.Count) < listadosAntes)
-        Assert.True(TotalPeleas(0.05D) > antes.Sum(Function(t) PeleasValidas(t, 0.05D).Count))
     End Sub
 
     <Fact>
