@@ -149,10 +149,10 @@ Public Class ClassDerby
 
                 If totalPeleasRN < _TotalPeleasAnterior Then totalPeleasRN = _TotalPeleasAnterior
 
-                ' After the attempt cap, if the best count seen beats the current one by more than
-                ' one, matching restarts from scratch and, with bandera set, stops as soon as that
-                ' best count is reached again.
-                If Intentos = TotalIntentos AndAlso totalPeleasRN > _TotalPeleasAnterior + 1 Then
+                ' At the last attempt, if the best count seen beats the current one by more than
+                ' one, matching restarts once and, with bandera set, stops as soon as that best
+                ' count is reached again.
+                If Intentos = TotalIntentos - 1 AndAlso Not bandera AndAlso totalPeleasRN > _TotalPeleasAnterior + 1 Then
                     Intentos = 1
                     bandera = True
                     reiniciar = True
@@ -493,7 +493,7 @@ Public Class ClassDerby
         Loop
         ' The sort order is flipped and the rounds rebuilt at most once, since CambioOrdenamiento_
         ' is never reset here.
-        If TotalDePeleas() <> Gallos.Count / 2 AndAlso TotalIntentos >= Intentos AndAlso Not CambioOrdenamiento_ Then
+        If TotalDePeleas() <> Gallos.Count / 2 AndAlso Intentos >= TotalIntentos AndAlso Not CambioOrdenamiento_ Then
             CambioOrdenamiento_ = True
             EsOrdenamientoAscendente = Not EsOrdenamientoAscendente
             Intentos = 0

@@ -170,7 +170,7 @@ Public Class ClassRonda
                     (Math.Abs(galloA_.Marca - GalloB.Marca) <= ClassDerby.ToleranciaMarcas Or ClassDerby.ToleranciaMarcas <= 0) AndAlso
                     (galloA_.NoPartido <> GalloB.NoPartido) AndAlso
                     (galloA_.Anillo <> GalloB.Anillo) AndAlso
-                    (Not EstaEnPeleas(GalloB)) AndAlso
+                    (Not EstaEnPeleas(galloA_)) AndAlso (Not EstaEnPeleas(GalloB)) AndAlso
                     (Not SonCompadres(galloA_.NoPartido, GalloB.NoPartido)) AndAlso
                     (EstanDentroDeTolerancia(galloA_, GalloB)) AndAlso
                     (Not YaSeEnfrentaronLosPartidos(galloA_, GalloB) Or ClassDerby.PermitirRepetirCotejosEntrePartidos = True) Then

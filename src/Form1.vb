@@ -98,12 +98,13 @@ Public Class Form1
 
     Private Sub ButtonReubicarR1_Click(sender As Object, e As EventArgs) Handles ButtonReubicarR1.Click
         If ListBox1.SelectedIndex > -1 Then
-            Dim formSeleccionarRonda_ = New FormSeleccionarRonda()
-            formSeleccionarRonda_.ShowDialog(Me)
-            ' SelectedIndex maps to GallosNoCotejables only because MostrarGallosSinCotejar adds
-            ' the birds in list order. Any change to that list between display and click breaks
-            ' this mapping.
-            Derby.ReubicarGallo(Derby.Rondas(0).GallosNoCotejables(ListBox1.SelectedIndex), 1, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            Using formSeleccionarRonda_ As New FormSeleccionarRonda()
+                If formSeleccionarRonda_.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                ' SelectedIndex maps to GallosNoCotejables only because MostrarGallosSinCotejar adds
+                ' the birds in list order. Any change to that list between display and click breaks
+                ' this mapping.
+                Derby.ReubicarGallo(Derby.Rondas(0).GallosNoCotejables(ListBox1.SelectedIndex), 1, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            End Using
 
             ' Pairing is redone so the moved bird can be matched in its new round before the boxes
             ' refresh.
@@ -114,9 +115,10 @@ Public Class Form1
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles ButtonReubicarR2.Click
         If ListBox2.SelectedIndex > -1 Then
-            Dim formSeleccionarRonda_ = New FormSeleccionarRonda()
-            formSeleccionarRonda_.ShowDialog(Me)
-            Derby.ReubicarGallo(Derby.Rondas(1).GallosNoCotejables(ListBox2.SelectedIndex), 2, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            Using formSeleccionarRonda_ As New FormSeleccionarRonda()
+                If formSeleccionarRonda_.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                Derby.ReubicarGallo(Derby.Rondas(1).GallosNoCotejables(ListBox2.SelectedIndex), 2, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            End Using
 
             Derby.CotejarPorRondas()
             MostrarPeleasYNoCotejados()
@@ -125,9 +127,10 @@ Public Class Form1
 
     Private Sub ButtonReubicarR3_Click(sender As Object, e As EventArgs) Handles ButtonReubicarR3.Click
         If ListBox3.SelectedIndex > -1 Then
-            Dim formSeleccionarRonda_ = New FormSeleccionarRonda()
-            formSeleccionarRonda_.ShowDialog(Me)
-            Derby.ReubicarGallo(Derby.Rondas(2).GallosNoCotejables(ListBox3.SelectedIndex), 3, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            Using formSeleccionarRonda_ As New FormSeleccionarRonda()
+                If formSeleccionarRonda_.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                Derby.ReubicarGallo(Derby.Rondas(2).GallosNoCotejables(ListBox3.SelectedIndex), 3, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            End Using
 
             Derby.CotejarPorRondas()
             MostrarPeleasYNoCotejados()
@@ -136,9 +139,10 @@ Public Class Form1
 
     Private Sub ButtonReubicarR4_Click(sender As Object, e As EventArgs) Handles ButtonReubicarR4.Click
         If ListBox4.SelectedIndex > -1 Then
-            Dim formSeleccionarRonda_ = New FormSeleccionarRonda()
-            formSeleccionarRonda_.ShowDialog(Me)
-            Derby.ReubicarGallo(Derby.Rondas(3).GallosNoCotejables(ListBox4.SelectedIndex), 4, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            Using formSeleccionarRonda_ As New FormSeleccionarRonda()
+                If formSeleccionarRonda_.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                Derby.ReubicarGallo(Derby.Rondas(3).GallosNoCotejables(ListBox4.SelectedIndex), 4, formSeleccionarRonda_.NumericUpDownRonda.Value)
+            End Using
 
             Derby.CotejarPorRondas()
             MostrarPeleasYNoCotejados()

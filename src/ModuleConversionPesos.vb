@@ -28,12 +28,12 @@ Module ModuleConversionPesos
             Dim parteEntera As Decimal = Int(valorDecimal_)
             Dim parteDecimal As Decimal = valorDecimal_ - parteEntera
 
-            ' The zeros and point of a fraction such as 0.15 are stripped so its digits become the
-            ' ounce part, giving "2.15".
+            ' The leading zero and point of a fraction such as 0.15 are stripped so its digits become
+            ' the ounce part, giving "2.15".
             If parteDecimal.ToString().IndexOf("0") = 0 Then
                 Try
                     If parteDecimal > 0 Then
-                        parteDecimal = parteDecimal.ToString().Replace("0", "").Replace(".", "")
+                        parteDecimal = parteDecimal.ToString().TrimStart("0"c).Replace(".", "")
                     Else
                         parteDecimal = "0"
                     End If

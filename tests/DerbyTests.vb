@@ -85,6 +85,11 @@ Public Class DerbyTests
         Assert.Empty(Cotejar({Gallo(4, "a", 2D), Gallo(3, "b", 2D)}, anterior).Peleas)
         ClassDerby.PermitirRepetirCotejosEntrePartidos = True
         Assert.Single(Cotejar({Gallo(4, "a", 2D), Gallo(3, "b", 2D)}, anterior).Peleas)
+
+        ' A bird that already fights in the round gets no second, pinned fight.
+        Dim ronda = Cotejar({Gallo(5, "a", 2D), Gallo(6, "b", 2D), Gallo(7, "c", 2D)})
+        Assert.False(ronda.FijarPeleaXGallo(ronda.Peleas(0).GalloA))
+        Assert.Single(ronda.Peleas)
     End Sub
 
     <Fact>
@@ -114,6 +119,7 @@ Public Class DerbyTests
 
         ' 2.15 lb-oz is 1.3324265 kg; 2.1 is 14 oz lighter, 2.8 only 7 oz, and the tolerance 0.08 is 8 oz.
         Assert.Equal("1.3324265", LBOnzaEnKilogramos(2.15D))
+        Assert.Equal("2.10", FormatoALBOnza(2.10D))
         ClassDerby.Tolerancia = 0.08D
         ClassDerby.MasaUsadaEnPesaje = ClassDerby.enuMasaParaPesaje.LibraOnza
         Assert.False(ronda.EstanDentroDeTolerancia(Gallo(1, "a", 2.15D), Gallo(2, "b", 2.1D)))

@@ -139,20 +139,27 @@ Public Class Form1Tests
 
         Assert.Equal(52, PeleasValidas(Form.TextBoxLibre.Text, 0.08D).Count)
         Assert.Empty(Form.ListBoxLibre.Items)
+
+        ' At 0.060 the ascending order leaves 4 birds after its attempts; the descending order leaves 2.
+        Form.NumericUpDownTolerancia.Value = 0.06D
+        Form.ButtonCotejarLibre.PerformClick()
+        Assert.Equal(51, PeleasValidas(Form.TextBoxLibre.Text, 0.06D).Count)
+        Assert.Equal(2, Form.ListBoxLibre.Items.Count)
     End Sub
 
     <Fact>
     Public Sub FijarLibreLePoneUnaPeleaFijadaAlGalloSeleccionado()
-        Form.NumericUpDownTolerancia.Value = 0.05D
+        ' At 0.070 the first bird listed has no free partner within the tolerance; the second has.
+        Form.NumericUpDownTolerancia.Value = 0.07D
         Form.ButtonCotejarLibre.PerformClick()
-        Assert.Equal(104, 2 * PeleasValidas(Form.TextBoxLibre.Text, 0.05D).Count + Form.ListBoxLibre.Items.Count)
-        Dim anillo_ = Anillo(Form.ListBoxLibre.Items(0))
-        Form.ListBoxLibre.SelectedIndex = 0
+        Assert.Equal(104, 2 * PeleasValidas(Form.TextBoxLibre.Text, 0.07D).Count + Form.ListBoxLibre.Items.Count)
+        Dim anillo_ = Anillo(Form.ListBoxLibre.Items(1))
+        Form.ListBoxLibre.SelectedIndex = 1
 
         Form.Button2.PerformClick()
 
         Assert.True(EstaEnPeleaFijada(anillo_, ClassDerby.Rondas(0)))
-        PeleasValidas(Form.TextBoxLibre.Text, 0.05D)
+        PeleasValidas(Form.TextBoxLibre.Text, 0.07D)
         Assert.Contains($"{anillo_}(", Form.TextBoxLibre.Text)
     End Sub
 End Class
