@@ -76,7 +76,7 @@ Public Class ClassRonda
             For Each Gallo In Me.Gallos
                 'si no está en peleas fijas y si No está como gallo que no fue cotejable.. Busca una pelea y la cotejará.
                 If Not ClassDerby.EstaGalloEnPeleaBloqueada(Gallo) AndAlso Not EstaEnPeleas(Gallo) Then
-                    If Not CotejarGallo(Gallo) AndAlso Not EstaEnPeleas(Gallo) Then
+                    If Not CotejarGallo(Gallo) Then
                         GallosNoCotejables.Add(Gallo)
                     End If
                 End If
@@ -98,8 +98,8 @@ Public Class ClassRonda
 
     ''' <summary>
     ''' Greedy pairing: it takes the first eligible opponent in sorted order, then recurses on the
-    ''' next unpaired bird, one call level per new fight. The result is that of the last bird
-    ''' reached: True when none remain, False when that bird finds no opponent.
+    ''' next unpaired bird, one call level per new fight. The result is True when this bird is
+    ''' paired (or is Nothing or already paired) and False when it finds no opponent.
     ''' </summary>
     Public Function CotejarGallo(ByRef galloA_ As ClassGallo) As Boolean
         Dim PuedeCotejar_ As Boolean = False
@@ -139,7 +139,8 @@ Public Class ClassRonda
                         Peleas.Add(NuevaPelea)
 
                         Dim _GalloA_ As ClassGallo = ObtenerGalloSinCotejar()
-                        Return CotejarGallo(_GalloA_)
+                        CotejarGallo(_GalloA_)
+                        Return True
 
                     End If
 
@@ -165,12 +166,13 @@ Public Class ClassRonda
         ' galloA_ must not be Nothing. Unlike CotejarGallo, this skips the locked-fight check and
         ' pairs no further birds. The fight is marked Fijada so BorrarPeleas keeps it.
         Dim PuedeCotejar_ As Boolean = False
+        If EstaEnPeleas(galloA_) Then Return False
         For Each GalloB In Gallos
             If (Not ClassDerby.CotejarSoloEntreAnillosDelMismoGrupo Or galloA_.IdGrupo = GalloB.IdGrupo) AndAlso
                     (Math.Abs(galloA_.Marca - GalloB.Marca) <= ClassDerby.ToleranciaMarcas Or ClassDerby.ToleranciaMarcas <= 0) AndAlso
                     (galloA_.NoPartido <> GalloB.NoPartido) AndAlso
                     (galloA_.Anillo <> GalloB.Anillo) AndAlso
-                    (Not EstaEnPeleas(galloA_)) AndAlso (Not EstaEnPeleas(GalloB)) AndAlso
+                    (Not EstaEnPeleas(GalloB)) AndAlso
                     (Not SonCompadres(galloA_.NoPartido, GalloB.NoPartido)) AndAlso
                     (EstanDentroDeTolerancia(galloA_, GalloB)) AndAlso
                     (Not YaSeEnfrentaronLosPartidos(galloA_, GalloB) Or ClassDerby.PermitirRepetirCotejosEntrePartidos = True) Then
