@@ -113,7 +113,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles ButtonReubicarR2.Click
+    Private Sub ButtonReubicarR2_Click(sender As Object, e As EventArgs) Handles ButtonReubicarR2.Click
         If ListBox2.SelectedIndex > -1 Then
             Using formSeleccionarRonda_ As New FormSeleccionarRonda()
                 If formSeleccionarRonda_.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
@@ -150,10 +150,10 @@ Public Class Form1
     End Sub
 
     Private Sub ButtonReubicacionAutomatica_Click(sender As Object, e As EventArgs) Handles ButtonReubicacionAutomatica.Click
-        ReubicacacionAutomatica()
+        ReubicacionAutomatica()
     End Sub
 
-    Private Sub ReubicacacionAutomatica()
+    Private Sub ReubicacionAutomatica()
         ' Cleared first so each automatic run starts with an empty list of relocations.
         Derby.ListaDeReubicaciones.Clear()
         Derby.TotalReubicaciones = 0
@@ -240,7 +240,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         If ListBoxLibre.SelectedIndex > -1 Then
             Derby.BorrarPeleas()
             ' The free mode has a single round, at index 0 with number 1.
