@@ -42,9 +42,9 @@ Public Class ClassDerby
                     Compadres.Add(New ClassCompadre With {.NoPartidoA = CShort(p_(0)), .NoPartidoB = CShort(p_(1))})
                     For Each p3 As ClassPartido In Partidos
                         If p3.NoPartido = p_(0) Then
-                            p3.TotalDeCómpadres += 1
+                            p3.TotalDeCompadres += 1
                         ElseIf p3.NoPartido = p_(1) Then
-                            p3.TotalDeCómpadres += 1
+                            p3.TotalDeCompadres += 1
                         End If
                     Next
                 Next

@@ -17,5 +17,5 @@ Public Class ClassPartido
     '''  Esta propiedad ayudará a calcular si un partido tiene mas de 3 compadres para penalizar una ronda ganada.
     ''' </summary>
     ''' <returns></returns>
-    Public Property TotalDeCómpadres As Short = 0
+    Public Property TotalDeCompadres As Short = 0
 End Class
