@@ -106,7 +106,7 @@ Public Class ClassDerby
     ''' </summary>
     Public Function ObtenerTotalDeRondas() As Short
         Dim MaxGallos As Short = 0
-        For Each p As ClassPartido In _Partidos
+        For Each p As ClassPartido In Partidos
             If MaxGallos < p.Gallos.Count Then
                 MaxGallos = p.Gallos.Count
             End If
@@ -142,7 +142,7 @@ Public Class ClassDerby
 
                 ' Single-bird pinning is skipped on the first attempt and whenever matching is
                 ' limited to the same group.
-                If TotalDePeleas() <> _Gallos.Count / 2 AndAlso Intentos > 1 AndAlso Not CotejarSoloEntreAnillosDelMismoGrupo Then
+                If TotalDePeleas() <> Gallos.Count / 2 AndAlso Intentos > 1 AndAlso Not CotejarSoloEntreAnillosDelMismoGrupo Then
                     FijarPeleasRondas()
                 End If
                 _TotalPeleasAnterior = TotalDePeleas()
@@ -160,9 +160,9 @@ Public Class ClassDerby
                 End If
 
             Loop Until (bandera AndAlso totalPeleasRN = _TotalPeleasAnterior) _
-            Or TotalDePeleas() = _Gallos.Count / 2 _
+            Or TotalDePeleas() = Gallos.Count / 2 _
             Or Intentos >= TotalIntentos - 1 _
-            Or TotalDePeleas() = (_Gallos.Count - (_Partidos.Count Mod 2) * TotalRondas) / 2
+            Or TotalDePeleas() = (Gallos.Count - (Partidos.Count Mod 2) * TotalRondas) / 2
         Loop While reiniciar
         Intentos = 0
 
@@ -217,7 +217,7 @@ Public Class ClassDerby
     Friend TotalReubicaciones As Short = 0
 
     Friend Sub ReubicacionAutomatica()
-        If TotalDePeleas() = _Gallos.Count / 2 Then Exit Sub
+        If TotalDePeleas() = Gallos.Count / 2 Then Exit Sub
         For Each ronda As ClassRonda In Rondas
             For Each gallo_ In ronda.GallosNoCotejables
                 For Each Ronda_ As ClassRonda In Rondas
