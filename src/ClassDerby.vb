@@ -3,7 +3,7 @@ Public Class ClassDerby
         ModuleLlenarDerbysDificiles.derby_ = derby_
         ModuleLlenarDerbysDificiles.derbyCompadres_ = excepciones_
         Dim d, s1 As String()
-        Dim p As New ClassPartido
+        Dim p As ClassPartido
         ConfiguracionDeRondas = Config_
         ' Teams are separated by one character; each team has a header and a bird list, and the
         ' header holds the team number and name.
@@ -17,9 +17,7 @@ Public Class ClassDerby
             ' Teams without birds are never added to Partidos.
             If d(1).Trim.Length > 0 Then
                 Dim _g As String()
-                Dim j As Short = -1
                 For Each gallo_ In d(1).Split(ChrW(9562))
-                    j += 1
                     _g = gallo_.Split(ChrW(9580))
                     ' Bird fields, in order: number, ring, weight, preset round, group Guid, mark;
                     ' a group that is not a valid Guid makes Guid.Parse throw.
@@ -372,8 +370,7 @@ Public Class ClassDerby
     End Function
 
     Public Function ReubicacionYaRealizada(GalloA_ As ClassGallo, NoRondaActual_ As Short, NoRondaDestino_ As Short) As Boolean
-        Dim G As New ClassGallo
-        G = ObtenerGalloDeXRondaXPartido(NoRondaDestino_, GalloA_.NoPartido)
+        Dim G As ClassGallo = ObtenerGalloDeXRondaXPartido(NoRondaDestino_, GalloA_.NoPartido)
 
         If Not IsNothing(G) Then
             For Each r_ As ClassReubicaciones In ListaDeReubicaciones

@@ -59,11 +59,9 @@ Public Class ClassRonda
         If EsOrdenamientoAscendente Then
             ' Birds with a higher predetermined round go first. Ties go lightest first here and
             ' heaviest first in the other branch. Gallos is replaced by the new sorted list.
-            Dim Lista = (From item In Gallos Order By item.RondaPredeterminaEnQueDebeCotejarse Descending, item.Peso).ToList
-            Gallos = Lista
+            Gallos = (From item In Gallos Order By item.RondaPredeterminaEnQueDebeCotejarse Descending, item.Peso).ToList
         Else
-            Dim Lista = (From item In Gallos Order By item.RondaPredeterminaEnQueDebeCotejarse Descending, item.Peso Descending).ToList
-            Gallos = Lista
+            Gallos = (From item In Gallos Order By item.RondaPredeterminaEnQueDebeCotejarse Descending, item.Peso Descending).ToList
         End If
 
     End Sub
@@ -138,8 +136,7 @@ Public Class ClassRonda
 
                         Peleas.Add(NuevaPelea)
 
-                        Dim _GalloA_ As ClassGallo = ObtenerGalloSinCotejar()
-                        CotejarGallo(_GalloA_)
+                        CotejarGallo(ObtenerGalloSinCotejar())
                         Return True
 
                     End If
