@@ -2,26 +2,26 @@ Public Class ClassDerby
     Public Sub New(derby_ As String, excepciones_ As String, Config_ As List(Of ClassConfiguracionDeRonda))
         ModuleLlenarDerbysDificiles.derby_ = derby_
         ModuleLlenarDerbysDificiles.derbyCompadres_ = excepciones_
-        Dim d, s1 As String()
+        Dim partesDelPartido, encabezado As String()
         Dim p As ClassPartido
         ConfiguracionDeRondas = Config_
         ' Teams are separated by one character; each team has a header and a bird list, and the
         ' header holds the team number and name.
-        Dim s = derby_.Split(ChrW(165))
-        For Each item In s
+        Dim partidosEnTexto = derby_.Split(ChrW(165))
+        For Each item In partidosEnTexto
             p = New ClassPartido
-            d = item.Split(ChrW(174))
-            s1 = d(0).Split(ChrW(126))
-            p.NoPartido = s1(0)
-            p.Nombre = s1(1)
+            partesDelPartido = item.Split(ChrW(174))
+            encabezado = partesDelPartido(0).Split(ChrW(126))
+            p.NoPartido = encabezado(0)
+            p.Nombre = encabezado(1)
             ' Teams without birds are never added to Partidos.
-            If d(1).Trim.Length > 0 Then
-                Dim _g As String()
-                For Each gallo_ In d(1).Split(ChrW(9562))
-                    _g = gallo_.Split(ChrW(9580))
+            If partesDelPartido(1).Trim.Length > 0 Then
+                Dim camposGallo As String()
+                For Each gallo_ In partesDelPartido(1).Split(ChrW(9562))
+                    camposGallo = gallo_.Split(ChrW(9580))
                     ' Bird fields, in order: number, ring, weight, preset round, group Guid, mark;
                     ' a group that is not a valid Guid makes Guid.Parse throw.
-                    p.Gallos.Add(New ClassGallo With {.Marca = _g(5), .IdGrupo = Guid.Parse(_g(4)), .NoGallo = _g(0), .Anillo = _g(1), .Peso = _g(2), .NoPartido = p.NoPartido, .RondaPredeterminaEnQueDebeCotejarse = CShort(_g(3))})
+                    p.Gallos.Add(New ClassGallo With {.Marca = camposGallo(5), .IdGrupo = Guid.Parse(camposGallo(4)), .NoGallo = camposGallo(0), .Anillo = camposGallo(1), .Peso = camposGallo(2), .NoPartido = p.NoPartido, .RondaPredeterminaEnQueDebeCotejarse = CShort(camposGallo(3))})
                     Gallos.Add(p.Gallos(p.Gallos.Count - 1))
                 Next
                 Partidos.Add(p)
@@ -32,17 +32,17 @@ Public Class ClassDerby
 
         ' Each pair lists two team numbers that must never meet; both teams get one more count.
         If Not derbyCompadres_.Trim = "" Then
-            Dim p_ As String()
-            Dim d_ = derbyCompadres_.Split(ChrW(174))
-            If d_.Count >= 1 Then
-                For Each item In d_
-                    p_ = item.Split(ChrW(198))
-                    Compadres.Add(New ClassCompadre With {.NoPartidoA = CShort(p_(0)), .NoPartidoB = CShort(p_(1))})
-                    For Each p3 As ClassPartido In Partidos
-                        If p3.NoPartido = p_(0) Then
-                            p3.TotalDeCompadres += 1
-                        ElseIf p3.NoPartido = p_(1) Then
-                            p3.TotalDeCompadres += 1
+            Dim par As String()
+            Dim pares = derbyCompadres_.Split(ChrW(174))
+            If pares.Count >= 1 Then
+                For Each item In pares
+                    par = item.Split(ChrW(198))
+                    Compadres.Add(New ClassCompadre With {.NoPartidoA = CShort(par(0)), .NoPartidoB = CShort(par(1))})
+                    For Each partido As ClassPartido In Partidos
+                        If partido.NoPartido = par(0) Then
+                            partido.TotalDeCompadres += 1
+                        ElseIf partido.NoPartido = par(1) Then
+                            partido.TotalDeCompadres += 1
                         End If
                     Next
                 Next
@@ -305,9 +305,9 @@ Public Class ClassDerby
     End Sub
 
     Friend Function ReubicarGallo(GalloA_ As ClassGallo, NoRondaActual_ As Short, NoRondaDestino_ As Short) As Boolean
-        For Each rPartes As ClassRonda In Rondas
-            If rPartes.NoRonda_ = NoRondaDestino_ Then
-                For Each GalloB_ As ClassGallo In rPartes.Gallos
+        For Each ronda As ClassRonda In Rondas
+            If ronda.NoRonda_ = NoRondaDestino_ Then
+                For Each GalloB_ As ClassGallo In ronda.Gallos
                     If GalloB_.NoPartido = GalloA_.NoPartido Then
                         If (CotejarSoloEntreAnillosDelMismoGrupo AndAlso GalloB_.IdGrupo = GalloA_.IdGrupo) Or Not CotejarSoloEntreAnillosDelMismoGrupo Then
                             ' The team-mate may come back only if it has no preset round (0) or its
@@ -316,7 +316,7 @@ Public Class ClassDerby
                                 ' Indexes Rondas by round number minus one, which holds only while
                                 ' rounds are numbered from 1 in list order.
                                 Rondas(NoRondaActual_ - 1).Gallos.Add(GalloB_)
-                                rPartes.Gallos.Remove(GalloB_)
+                                ronda.Gallos.Remove(GalloB_)
                                 BorrarPeleasXGallo(GalloB_.Anillo)
                                 ListaDeReubicaciones.Add(New ClassReubicaciones With {.GalloA = GalloA_, .GalloB = GalloB_, .RondaGalloA = NoRondaActual_, .RondaGalloB = NoRondaDestino_})
                                 Exit For
@@ -328,7 +328,7 @@ Public Class ClassDerby
                 Next
                 ' With no team-mate in the destination, or none in the same group when groups are
                 ' enforced, the bird moves alone and the call still returns True.
-                rPartes.Gallos.Add(GalloA_)
+                ronda.Gallos.Add(GalloA_)
                 Rondas(NoRondaActual_ - 1).Gallos.Remove(GalloA_)
                 BorrarPeleasXGallo(GalloA_.Anillo)
                 Exit For
@@ -343,10 +343,10 @@ Public Class ClassDerby
         ' its list is still being walked.
         Do
             borrada = False
-            For Each rPartes As ClassRonda In Rondas
-                For Each pelea As ClassPelea In rPartes.Peleas
+            For Each ronda As ClassRonda In Rondas
+                For Each pelea As ClassPelea In ronda.Peleas
                     If pelea.GalloA.Anillo = Anillo_ Or pelea.GalloB.Anillo = Anillo_ Then
-                        rPartes.Peleas.Remove(pelea)
+                        ronda.Peleas.Remove(pelea)
                         borrada = True
                         Exit For
                     End If
@@ -357,9 +357,9 @@ Public Class ClassDerby
     End Sub
 
     Public Function ObtenerGalloDeXRondaXPartido(NoRonda As Short, NoPartido_ As Short) As ClassGallo
-        For Each rPartes As ClassRonda In Rondas
-            If rPartes.NoRonda_ = NoRonda Then
-                For Each Gallo_ As ClassGallo In rPartes.Gallos
+        For Each ronda As ClassRonda In Rondas
+            If ronda.NoRonda_ = NoRonda Then
+                For Each Gallo_ As ClassGallo In ronda.Gallos
                     If Gallo_.NoPartido = NoPartido_ Then
                         Return Gallo_
                     End If
@@ -398,8 +398,8 @@ Public Class ClassDerby
 
     Public Function TotalDePeleas() As Short
         Dim tp As Short = 0
-        For Each rp As ClassRonda In Rondas
-            For Each peleas As ClassPelea In rp.Peleas
+        For Each ronda As ClassRonda In Rondas
+            For Each pelea As ClassPelea In ronda.Peleas
                 tp += 1
             Next
         Next
@@ -457,8 +457,8 @@ Public Class ClassDerby
     Public Function AgregadoARonda(gallo_ As ClassGallo) As Boolean
         Dim AgregadoAlgunaVez As Boolean = False
 
-        For Each rPartes As ClassRonda In Rondas
-            For Each G_ As ClassGallo In rPartes.Gallos
+        For Each ronda As ClassRonda In Rondas
+            For Each G_ As ClassGallo In ronda.Gallos
                 If G_.NoPartido = gallo_.NoPartido Then
                     AgregadoAlgunaVez = True
                     Exit For
@@ -468,7 +468,7 @@ Public Class ClassDerby
                 ' A preset bird already placed is skipped here; returns False when every round
                 ' already holds its team or the bird.
                 If Not ExisteGalloEnAlgunaRonda(gallo_) Then
-                    rPartes.Gallos.Add(gallo_)
+                    ronda.Gallos.Add(gallo_)
                     Return True
                 End If
             Else
